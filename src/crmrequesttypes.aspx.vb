@@ -128,10 +128,9 @@ Partial Public Class CRM_CRMRequestTypes
             If txtDesc.Value = "" Then
                 _genFun.RunScript(Me, "ShowError('Warning','Please enter Request Type');", False)
 
-                ' The ID carries the ContentPlaceHolder1 prefix of the rendered control; moving
-                ' the div or renaming the placeholder breaks this selector. Reshowing the dialog
-                ' lets the user correct the entry.
-                _genFun.RunScript(Me, "$('#ContentPlaceHolder1_AddRqstTypeDiv').show();", True)
+                ' The selector takes the rendered ID from ClientID, whose prefix differs between
+                ' hosts. Reshowing the dialog lets the user correct the entry.
+                _genFun.RunScript(Me, "$('#" & AddRqstTypeDiv.ClientID & "').show();", True)
                 txtDesc.Focus()
                 Exit Sub
             End If
@@ -148,7 +147,7 @@ Partial Public Class CRM_CRMRequestTypes
 
                     _genFun.RunScript(Me, "ShowError('Warning','Request Type Already Added');", False)
 
-                    _genFun.RunScript(Me, "$('#ContentPlaceHolder1_AddRqstTypeDiv').show();", True)
+                    _genFun.RunScript(Me, "$('#" & AddRqstTypeDiv.ClientID & "').show();", True)
                     Exit Sub
                 End If
             End If
@@ -176,7 +175,7 @@ Partial Public Class CRM_CRMRequestTypes
                 ' one.
                 clear()
 
-                _genFun.RunScript(Me, "$('#ContentPlaceHolder1_AddRqstTypeDiv').hide();", True)
+                _genFun.RunScript(Me, "$('#" & AddRqstTypeDiv.ClientID & "').hide();", True)
 
                 ' Page_Load already built the table before this click handler ran, so it is
                 ' rebuilt here to include the saved row.
@@ -211,8 +210,8 @@ Partial Public Class CRM_CRMRequestTypes
         Try
             dt = _crmBll.LoadRqstTypeDetails(hdnSlno.Value)
             If dt.Rows.Count > 0 Then
-                _genFun.RunScript(Me, "$('#ContentPlaceHolder1_AddRqstTypeDiv').show();", True)
-                _genFun.RunScript(Me, "$('#ContentPlaceHolder1_divBackground').show();", True)
+                _genFun.RunScript(Me, "$('#" & AddRqstTypeDiv.ClientID & "').show();", True)
+                _genFun.RunScript(Me, "$('#" & divBackground.ClientID & "').show();", True)
                 txtDesc.Value = dt.Rows(0).Item("CRC_DESC").ToString
                 ' Kept uppercased so the rename test in btnSave_Click ignores case.
                 hidrequesttype.Value = dt.Rows(0).Item("CRC_DESC").ToString.ToUpper
