@@ -86,7 +86,7 @@ Public Class RequestTypesPageTests
         Assert.Matches("txtDesc""[^>]*>Billing</textarea>", delta)
         Assert.Matches("hidrequesttype""[^>]*value=""BILLING""", delta)
         Assert.Contains("<option selected=""selected"" value=""N"">", delta)
-        Assert.Contains("$('#ctl00_ContentPlaceHolder1_AddRqstTypeDiv').show();", delta)
+        Assert.Single(Regex.Matches(delta, "\$\('#ctl00_ContentPlaceHolder1_AddRqstTypeDiv'\)\.show\(\);"))
         Assert.Contains("$('#ctl00_ContentPlaceHolder1_divBackground').show();", delta)
 
         delta = _site.Click("btnSave", "billing", slno:=code, hiddenDesc:="BILLING", active:="Y")
