@@ -57,7 +57,6 @@ nohup fastcgi-mono-server4 /applications=/:"$root/src/" /socket=tcp:127.0.0.1:91
 echo $! > "$run/mono.pid"
 nohup nginx -c "$run/nginx.conf" > "$run/nginx.log" 2>&1 &
 
-
 url=http://127.0.0.1:8080/CRM/CRMRequestTypes.aspx
 for _ in $(seq 60); do
     curl -sf -o /dev/null "$url" && { echo "Serving $url"; exit 0; }

@@ -1,6 +1,6 @@
 ' Stand-in for the CRM sign-in page, which is not part of this code: a form with one field that
-' puts the user into the session and goes back to the page asked for. src/bin/CRMLogin.aspx.compiled serves it at
-' ~/CRM/CRMLogin.aspx, where GenFunction.CheckCRMSession sends a request with no CRM user.
+' puts the user into the session and goes back to the page asked for. src/bin/CRMLogin.aspx.compiled
+' serves it at ~/CRM/CRMLogin.aspx, where GenFunction.CheckCRMSession sends a request with no CRM user.
 
 Public Class CrmSignIn
     Implements IHttpHandler, System.Web.SessionState.IRequiresSessionState
