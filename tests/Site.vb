@@ -4,6 +4,8 @@ Public Class Site
     Public Const PageUrl As String = "/CRM/CRMRequestTypes.aspx"
     Private Const Field As String = "ctl00$ContentPlaceHolder1$"
     Public Shared ReadOnly SiteRoot As String = FindSiteRoot()
+    Private Shared ReadOnly ConnectionString As String = XDocument.Load(Path.Combine(SiteRoot, "Web.config")).Descendants("add").
+        First(Function(e) e.Attribute("name").Value = "CrmDb").Attribute("connectionString").Value
     Private ReadOnly _client As HttpClient
 
     Public Sub New()
@@ -49,9 +51,7 @@ Public Class Site
 
     ''' <summary>Runs SQL with positional parameters on the site's database; returns the rows.</summary>
     Public Shared Function Sql(command As String, ParamArray values As Object()) As List(Of Object())
-        Dim connectionString = XDocument.Load(Path.Combine(SiteRoot, "Web.config")).Descendants("add").
-            First(Function(e) e.Attribute("name").Value = "CrmDb").Attribute("connectionString").Value
-        Using connection As New NpgsqlConnection(connectionString), cmd As New NpgsqlCommand(command, connection)
+        Using connection As New NpgsqlConnection(ConnectionString), cmd As New NpgsqlCommand(command, connection)
             connection.Open()
             For Each value In values
                 cmd.Parameters.Add(New NpgsqlParameter With {.Value = If(value, DBNull.Value)})

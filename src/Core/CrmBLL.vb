@@ -27,7 +27,7 @@ Namespace Cylaza.Mediware.CAS.Core
             End Using
         End Function
 
-        Private Shared Function Query(sql As String, parameter As NpgsqlParameter) As DataTable
+        Private Shared Function Query(sql As String, Optional parameter As NpgsqlParameter = Nothing) As DataTable
             Dim table As New DataTable
             Using connection As NpgsqlConnection = Open(), command As New NpgsqlCommand(sql, connection)
                 If parameter IsNot Nothing Then command.Parameters.Add(parameter)
@@ -36,10 +36,6 @@ Namespace Cylaza.Mediware.CAS.Core
                 End Using
             End Using
             Return table
-        End Function
-
-        Private Shared Function Query(sql As String) As DataTable
-            Return Query(sql, Nothing)
         End Function
 
         Private Shared Function Open() As NpgsqlConnection
