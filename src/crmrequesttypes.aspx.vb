@@ -102,11 +102,11 @@ Partial Public Class CRM_CRMRequestTypes
                     strbuilder.AppendLine("   ")
 
                     strbuilder.AppendLine("</td>")
+                    strbuilder.AppendLine("</tr>")
                 Next
 
 
                 strbuilder.AppendLine("</tbody>")
-                strbuilder.AppendLine("</tr>")
                 strbuilder.AppendLine("</table>")
                 CRMRqstDtls.InnerHtml = strbuilder.ToString()
             Else
@@ -191,6 +191,7 @@ Partial Public Class CRM_CRMRequestTypes
         Catch ex As Exception
             Dim _genFun As New GenFunction
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.RunScript(Me, "ShowError('Error','Error on Saving');", True)
         End Try
     End Sub
 
