@@ -18,8 +18,7 @@ Partial Public Class CRM_CRMRequestTypes
     Private _crmBll As New CrmBLL
 
     Protected Sub Page_Load(sender As Object, e As System.EventArgs) Handles Me.Load
-        Dim commonFun As New GenFunction()
-        commonFun.CheckCRMSession()
+        _genFun.CheckCRMSession()
         ' Runs on every request, postbacks included, so the table always reflects the current
         ' data.
         FillRqstTypeRepeater()
@@ -115,7 +114,6 @@ Partial Public Class CRM_CRMRequestTypes
             End If
 
         Catch ex As Exception
-            Dim _genFun As New GenFunction
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
 
@@ -124,7 +122,6 @@ Partial Public Class CRM_CRMRequestTypes
     Protected Sub btnSave_Click(sender As Object, e As System.EventArgs) Handles btnSave.Click
         Try
             Dim crqsttype As New CrnRqstType
-            Dim CrmBLL1 As New CrmBLL
             If txtDesc.Value = "" Then
                 _genFun.RunScript(Me, "ShowError('Warning','Please enter Request Type');", False)
 
@@ -141,7 +138,7 @@ Partial Public Class CRM_CRMRequestTypes
             ' " billing ", so no lookup runs.
             If hdnSlno.Value = "" Or hidrequesttype.Value.Trim.ToUpper <> txtDesc.Value.Trim.ToUpper Then
 
-                Dim dtCheck As DataTable = CrmBLL1.CheckingRqstTypeDuplication(txtDesc.Value.ToUpper)
+                Dim dtCheck As DataTable = _crmBll.CheckingRqstTypeDuplication(txtDesc.Value.ToUpper)
 
                 If dtCheck.Rows.Count > 0 Then
 
@@ -163,7 +160,7 @@ Partial Public Class CRM_CRMRequestTypes
             End With
 
             Dim Slno As String = ""
-            Slno = CrmBLL1.SaveCRMRqstType(crqsttype)
+            Slno = _crmBll.SaveCRMRqstType(crqsttype)
 
             ' The returned string is converted to Boolean here, so "True" or a nonzero number
             ' counts as success.
@@ -189,7 +186,6 @@ Partial Public Class CRM_CRMRequestTypes
 
 
         Catch ex As Exception
-            Dim _genFun As New GenFunction
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             _genFun.RunScript(Me, "ShowError('Error','Error on Saving');", True)
         End Try
@@ -206,8 +202,6 @@ Partial Public Class CRM_CRMRequestTypes
     Protected Sub btnEditDisp_ServerClick(sender As Object, e As System.EventArgs) Handles btnEditDisp.ServerClick
 
         Dim dt As New DataTable
-        Dim Dt1 As New DataTable
-        Dim data As Integer = 0
         Try
             dt = _crmBll.LoadRqstTypeDetails(hdnSlno.Value)
             If dt.Rows.Count > 0 Then
@@ -220,7 +214,6 @@ Partial Public Class CRM_CRMRequestTypes
 
             End If
         Catch ex As Exception
-            Dim _genFun As New GenFunction
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
 
